@@ -337,10 +337,10 @@ Public Class frmMemolist
                         Case "보이기", "감추기", "영구삭제", "삭제", "메모위치초기화"
                             rr = crg(j).Row + i
                         Case "복원"
-                            rr = crg(j).Row - mychk
-                            If rr <> 0 Then
-                                mychk += 1
-                            End If
+                            ' Each restore refreshes the trash list, so the rows below a restored
+                            ' one move up by one.
+                            rr = crg(j).Row + i - mychk
+                            mychk += 1
                     End Select
 
                     ' The Auto cell holds me_auto. MemoWork takes it as a string, and it is
@@ -362,8 +362,9 @@ Public Class frmMemolist
 
         sv = Nothing
 
-        ' The list is reloaded only after every selected memo is processed, so the row indexes
-        ' read in the loop still match the rows the user selected.
+        ' The list is reloaded after every selected memo is processed. A memo window that opens
+        ' in the loop reloads it at once through its save; only a restore takes a row out above
+        ' the ones still to come, which the row arithmetic above allows for.
         Call MemoListRead(ChkGubun.Checked)
     End Sub
 
@@ -516,8 +517,8 @@ Public Class frmMemolist
         Dim QuerySave As String
 
         '해당USER값 읽어오는 부분
-        strSet = IIf(ChkSet.Checked = True, "Y", "N")
-        strSetUser = IIf(ChkSet.Checked = True, COMNAME, "")
+        strSet = IIf(ChkSet.Checked = True, "N", "Y")
+        strSetUser = IIf(ChkSet.Checked = True, "", COMNAME)
 
         QuerySave = String.Format("UPDATE baselist SET                              
                               bl_etc1 = '{0}',
