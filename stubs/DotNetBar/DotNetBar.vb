@@ -112,6 +112,64 @@ Namespace DevComponents.DotNetBar.Controls
         Inherits RichTextBox
         Public ReadOnly Property BackgroundStyle As New ElementStyle
 
+        ' Mono's RichTextBox writes broken RTF for text beyond ASCII and for braces, and drops
+        ' double-byte \'hh pairs when it reads, so this control writes its own RTF (text beyond
+        ' ASCII as \u escapes) and reads \'hh runs through the code page that the RTF names. Like
+        ' the Windows control it ends the RTF with a paragraph mark and drops that mark on reading.
+        Public Shadows Property Rtf As String
+            Get
+                Return WriteRtf()
+            End Get
+            Set(value As String)
+                Dim CodePage = Global.System.Text.RegularExpressions.Regex.Match(value, "\\ansicpg(\d+)")
+                Dim enc = Global.System.Text.Encoding.GetEncoding(If(CodePage.Success, CInt(CodePage.Groups(1).Value), 1252))
+                MyBase.Rtf = Global.System.Text.RegularExpressions.Regex.Replace(value, "(\\'[0-9a-fA-F]{2})+",
+                    Function(m) Escape(enc.GetString(m.Value.Split({"\'"}, StringSplitOptions.RemoveEmptyEntries).Select(Function(h) Convert.ToByte(h, 16)).ToArray())))
+                If Text.EndsWith(vbLf) Then
+                    [Select](TextLength - 1, 1)
+                    SelectedText = ""
+                End If
+            End Set
+        End Property
+
+        ' One run for each change of font, style or colour.
+        Private Function WriteRtf() As String
+            Dim fonts As New List(Of String), colors As New List(Of Integer), body As New Global.System.Text.StringBuilder()
+            Dim content = Text, start = SelectionStart, length = SelectionLength, run As String = ""
+            For i = 0 To content.Length - 1
+                [Select](i, 1)
+                Dim f = If(SelectionFont, Font), c = SelectionColor.ToArgb()
+                If Not fonts.Contains(f.Name) Then fonts.Add(f.Name)
+                If Not colors.Contains(c) Then colors.Add(c)
+                Dim format = String.Format("\f{0}\fs{1}{2}{3}{4}{5}\cf{6} ", fonts.IndexOf(f.Name), CInt(f.SizeInPoints * 2),
+                    If(f.Bold, "\b", "\b0"), If(f.Italic, "\i", "\i0"), If(f.Underline, "\ul", "\ulnone"), If(f.Strikeout, "\strike", "\strike0"), colors.IndexOf(c) + 1)
+                If format <> run Then body.Append(format)
+                run = format
+                body.Append(Escape(content(i)))
+            Next
+            [Select](start, length)
+            Return "{\rtf1\ansi\ansicpg949\deff0{\fonttbl" & String.Concat(fonts.Select(Function(n, k) "{\f" & k & "\fnil " & Escape(n) & ";}")) &
+                "}{\colortbl;" & String.Concat(colors.Select(Function(k) String.Format("\red{0}\green{1}\blue{2};", Color.FromArgb(k).R, Color.FromArgb(k).G, Color.FromArgb(k).B))) &
+                "}\uc1\pard " & body.ToString() & "\par}"
+        End Function
+
+        Private Shared Function Escape(s As String) As String
+            Dim result As New Global.System.Text.StringBuilder()
+            For Each ch In s
+                Select Case ch
+                    Case "\"c, "{"c, "}"c
+                        result.Append("\" & ch)
+                    Case vbLf
+                        result.Append("\par ")
+                    Case vbTab
+                        result.Append("\tab ")
+                    Case Else
+                        If AscW(ch) < 128 Then result.Append(ch) Else result.Append("\u" & CShort(AscW(ch) - If(AscW(ch) > 32767, 65536, 0)) & "?")
+                End Select
+            Next
+            Return result.ToString()
+        End Function
+
         Public Property BackColorRichTextBox As Color
             Get
                 Return BackColor

@@ -502,13 +502,17 @@ Namespace FarPoint.Win.Spread
             If e.RowIndex < ActiveSheet.RowCount Then e.Value = ActiveSheet.Cells(e.RowIndex, e.ColumnIndex).Value
         End Sub
 
-        ' A click on a column header comes as row 0 with ColumnHeader True.
         Private Sub Grid_CellMouseClick(sender As Object, e As DataGridViewCellMouseEventArgs) Handles Grid.CellMouseClick
-            If e.ColumnIndex >= 0 Then RaiseEvent CellClick(Me, New CellClickEventArgs(Math.Max(e.RowIndex, 0), e.ColumnIndex, e.Button, e.RowIndex < 0))
+            If e.RowIndex >= 0 AndAlso e.ColumnIndex >= 0 Then RaiseEvent CellClick(Me, New CellClickEventArgs(e.RowIndex, e.ColumnIndex, e.Button, False))
+        End Sub
+
+        ' A click on a column header comes as row 0 with ColumnHeader True.
+        Private Sub Grid_ColumnHeaderMouseClick(sender As Object, e As DataGridViewCellMouseEventArgs) Handles Grid.ColumnHeaderMouseClick
+            RaiseEvent CellClick(Me, New CellClickEventArgs(0, e.ColumnIndex, e.Button, True))
         End Sub
 
         Private Sub Grid_CellMouseDoubleClick(sender As Object, e As DataGridViewCellMouseEventArgs) Handles Grid.CellMouseDoubleClick
-            If e.ColumnIndex >= 0 Then RaiseEvent CellDoubleClick(Me, New CellClickEventArgs(Math.Max(e.RowIndex, 0), e.ColumnIndex, e.Button, e.RowIndex < 0))
+            If e.RowIndex >= 0 AndAlso e.ColumnIndex >= 0 Then RaiseEvent CellDoubleClick(Me, New CellClickEventArgs(e.RowIndex, e.ColumnIndex, e.Button, False))
         End Sub
 
         Private Sub Grid_KeyDown(sender As Object, e As KeyEventArgs) Handles Grid.KeyDown
