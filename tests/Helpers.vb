@@ -9,7 +9,7 @@ Imports Xunit
 ''' </summary>
 Public MustInherit Class MemoTest
     Implements IDisposable
-    Protected ReadOnly User As String = "t" & Guid.NewGuid().ToString("N").Substring(0, 12)
+    Protected User As String = "t" & Guid.NewGuid().ToString("N").Substring(0, 12)
 
     Public Sub New()
         If myCon Is Nothing Then
