@@ -84,8 +84,16 @@ Public MustInherit Class MemoTest
         Return list.SprMemolist.Controls.OfType(Of DataGridView)().Single()
     End Function
 
-    ''' <summary>A click on a grid cell; row -1 is the column header.</summary>
+    ''' <summary>A click on a grid cell; row -1 is the column header. A single click on a cell comes
+    ''' as the mouse gives it: the press, then the click.</summary>
     Protected Shared Sub ClickCell(list As frmMemolist, row As Integer, column As Integer, button As MouseButtons, Optional twice As Boolean = False)
+        If row >= 0 AndAlso Not twice Then
+            Dim cell = Grid(list).GetCellDisplayRectangle(column, row, False)
+            Dim press As New MouseEventArgs(button, 1, cell.X + 2, cell.Y + 2, 0)
+            Raise(Grid(list), "OnMouseDown", press)
+            Raise(Grid(list), "OnMouseClick", press)
+            Return
+        End If
         Raise(Grid(list), If(row < 0, "OnColumnHeaderMouseClick", If(twice, "OnCellMouseDoubleClick", "OnCellMouseClick")),
               New DataGridViewCellMouseEventArgs(column, row, 1, 1, New MouseEventArgs(button, If(twice, 2, 1), 1, 1, 0)))
     End Sub

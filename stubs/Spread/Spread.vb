@@ -441,11 +441,21 @@ Namespace FarPoint.Win.Spread
         End Sub
     End Class
 
+    ' Like Spread, a right button press on a cell leaves the selection as it is; the CellClick
+    ' handler decides.
+    Friend Class SpreadGrid
+        Inherits DataGridView
+
+        Protected Overrides Sub OnMouseDown(e As MouseEventArgs)
+            If e.Button <> MouseButtons.Right OrElse HitTest(e.X, e.Y).Type <> DataGridViewHitTestType.Cell Then MyBase.OnMouseDown(e)
+        End Sub
+    End Class
+
     Public Class FpSpread
         Inherits Control
         Implements ISupportInitialize
 
-        Friend WithEvents Grid As New DataGridView With {
+        Friend WithEvents Grid As New SpreadGrid With {
             .Dock = DockStyle.Fill, .VirtualMode = True, .ReadOnly = True, .AllowUserToAddRows = False,
             .AllowUserToDeleteRows = False, .AllowUserToResizeRows = False, .RowHeadersVisible = False,
             .SelectionMode = DataGridViewSelectionMode.FullRowSelect, .MultiSelect = True,
