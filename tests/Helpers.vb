@@ -94,7 +94,7 @@ Public MustInherit Class MemoTest
             Raise(Grid(list), "OnMouseClick", press)
             Return
         End If
-        Raise(Grid(list), If(row < 0, "OnColumnHeaderMouseClick", If(twice, "OnCellMouseDoubleClick", "OnCellMouseClick")),
+        Raise(Grid(list), If(row < 0, "OnColumnHeaderMouseClick", "OnCellMouseDoubleClick"),
               New DataGridViewCellMouseEventArgs(column, row, 1, 1, New MouseEventArgs(button, If(twice, 2, 1), 1, 1, 0)))
     End Sub
 
