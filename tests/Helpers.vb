@@ -14,6 +14,7 @@ Public MustInherit Class MemoTest
     Public Sub New()
         If myCon Is Nothing Then
             myCon = New MySqlConnection(Configuration.ConfigurationManager.ConnectionStrings("pelvoZo").ConnectionString)
+            myCon.Open()
             WSREC.DBDir = myCon.Database
         End If
         COMNAME = Environment.MachineName
