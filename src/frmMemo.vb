@@ -63,8 +63,8 @@ Public Class frmMemo
     Protected Overrides Sub WndProc(ByRef m As System.Windows.Forms.Message)
         If m.Msg = WM_NCHITTEST Then
             ' lParam holds screen coordinates, with x in the low 16 bits and y in the high 16
-            ' bits.
-            Dim p = New Point((m.LParam.ToInt32() And &HFFFF), m.LParam.ToInt32() >> 16)
+            ' bits, both signed: a screen left of or above the primary gives negative values.
+            Dim p = New Point(m.LParam.ToInt32() << 16 >> 16, m.LParam.ToInt32() >> 16)
             p = PointToClient(p)
 
             ' A 4-pixel band on each edge reports a resize hit code so the borderless form can be
@@ -119,6 +119,7 @@ Public Class frmMemo
         ' The 2-pixel border takes the header colour, which is why colour changes call Invalidate.
         Dim myPen As Pen = New Pen(PnlTitle.BackColor, 2) 'Pen 클래스 인스턴스 생성
         e.Graphics.DrawRectangle(myPen, Me.ClientRectangle) 'Rectangle 으로 그리기
+        myPen.Dispose()
     End Sub
 #End Region
 
@@ -134,8 +135,8 @@ Public Class frmMemo
 
         If Not NewGubun Then
             ' No row means the memo is marked deleted (me_dc '1'), belongs to another user or does
-            ' not exist.
-            If Not MemoSetRead() Then Me.Close()
+            ' not exist. The form then closes without saving anything over that row.
+            If Not MemoSetRead() Then Me.Close() : Exit Sub
         Else
             ' A Color left unset is Empty, so only a colour passed in replaces the header colour.
             If NewMemoColor <> Nothing Then

@@ -45,8 +45,10 @@ Public MustInherit Class MemoTest
         Return Scalar("SELECT " & column & " FROM memo WHERE me_auto = @p0", auto)
     End Function
 
+    ''' <summary>The memo windows open now. Mono leaves a form closed during its Load in OpenForms,
+    ''' disposed.</summary>
     Protected Shared Function OpenMemos() As List(Of frmMemo)
-        Return Application.OpenForms.OfType(Of frmMemo)().ToList()
+        Return Application.OpenForms.OfType(Of frmMemo)().Where(Function(m) Not m.IsDisposed).ToList()
     End Function
 
     Protected Shared Function OpenAutos() As Integer()

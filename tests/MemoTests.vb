@@ -37,6 +37,13 @@ Public Class MemoTests
         Assert.Equal(New Size(300, 200), memo.Size)
         Assert.True(memo.TopMost)
         Assert.Equal(auto, memo.Tag)
+        memo.Close()
+
+        Query("UPDATE memo SET me_dc = '1' WHERE me_auto = @p0", auto)
+        PreMemoLoad(auto, User)
+        Assert.Empty(OpenMemos())
+        Assert.Equal("1", MemoField(auto, "me_dc"))
+        Assert.Equal("제목 'x' ?", MemoField(auto, "me_title"))
     End Sub
 
     <Fact>
