@@ -5,7 +5,7 @@ Public Class ListTests
     Inherits MemoTest
 
     <Fact>
-    Public Sub J1_ListShowsMemosOutsideTheTrashLatestFirstWithStateAndCutText()
+    Public Sub ListShowsMemosOutsideTheTrashLatestFirstWithStateAndCutText()
         Dim shown = MakeMemo(New String("가"c, 60), "0", "20200101000000")
         Dim hidden = MakeMemo("hidden", "2", "20210101000000")
         MakeMemo("trashed", "1", "20220101000000")
@@ -21,7 +21,7 @@ Public Class ListTests
     End Sub
 
     <Fact>
-    Public Sub J2_NewMemoButtonAddsBothRowsAndOpensTheMemo()
+    Public Sub NewMemoButtonAddsBothRowsAndOpensTheMemo()
         Dim list = OpenList()
         list.cmdNewMemo.PerformClick()
 
@@ -32,7 +32,7 @@ Public Class ListTests
     End Sub
 
     <Fact>
-    Public Sub J3_TrashViewListsOnlyTrashAndOffersRestoreAndEmpty()
+    Public Sub TrashViewListsOnlyTrashAndOffersRestoreAndEmpty()
         MakeMemo("kept")
         Dim trashed = MakeMemo("trashed", "1")
         Dim list = OpenList()
@@ -47,7 +47,7 @@ Public Class ListTests
     End Sub
 
     <Fact>
-    Public Sub J4_DoubleClickOnHiddenMemoShowsItOnlyOnce()
+    Public Sub DoubleClickOnHiddenMemoShowsItOnlyOnce()
         Dim auto = MakeMemo("hidden", "2")
         Dim list = OpenList()
         ClickCell(list, 0, 2, MouseButtons.Left, twice:=True)
@@ -59,7 +59,7 @@ Public Class ListTests
     End Sub
 
     <Fact>
-    Public Sub J5_DoubleClickOnShownMemoHidesIt()
+    Public Sub DoubleClickOnShownMemoHidesIt()
         Dim auto = MakeMemo("shown")
         Dim list = OpenList()
         list.tsmHide.PerformClick()
@@ -74,7 +74,7 @@ Public Class ListTests
     End Sub
 
     <Fact>
-    Public Sub J6_TrashAsksFirstThenTrashesAndClosesTheWindow()
+    Public Sub TrashAsksFirstThenTrashesAndClosesTheWindow()
         Dim auto = MakeMemo("memo")
         Dim list = OpenList()
         PreMemoLoad(auto, User)
@@ -92,7 +92,7 @@ Public Class ListTests
     End Sub
 
     <Fact>
-    Public Sub J7_RestoringABlockRestoresExactlyTheSelectedMemos()
+    Public Sub RestoringABlockRestoresExactlyTheSelectedMemos()
         Dim autos = Enumerable.Range(0, 5).Select(Function(i) MakeMemo("memo" & i, "1", "2020010100000" & (9 - i))).ToArray()
         Dim list = OpenList()
         list.ChkGubun.Checked = True
@@ -107,7 +107,7 @@ Public Class ListTests
     End Sub
 
     <Fact>
-    Public Sub J8_EmptyAsksFirstThenDeletesTheRows()
+    Public Sub EmptyAsksFirstThenDeletesTheRows()
         Dim auto = MakeMemo("trashed", "1")
         Dim list = OpenList()
         list.ChkGubun.Checked = True
@@ -119,7 +119,7 @@ Public Class ListTests
     End Sub
 
     <Fact>
-    Public Sub J9_ResetPositionCentresThisComputersPointAndReopens()
+    Public Sub ResetPositionCentresThisComputersPointAndReopens()
         Dim auto = MakeMemo("memo")
         Query("UPDATE memoposition SET mep_xpoint = '5', mep_ypoint = '6' WHERE mep_meauto = @p0", auto)
         Dim list = OpenList()
@@ -132,7 +132,7 @@ Public Class ListTests
     End Sub
 
     <Fact>
-    Public Sub J10_BlockOperationsTakeEveryRowAndRightClickKeepsTheBlock()
+    Public Sub BlockOperationsTakeEveryRowAndRightClickKeepsTheBlock()
         Dim autos = Enumerable.Range(0, 3).Select(Function(i) MakeMemo("memo" & i, "2", "2020010100000" & (9 - i))).ToArray()
         Dim list = OpenList()
         SelectRows(list, 0, 2)
@@ -150,7 +150,7 @@ Public Class ListTests
     End Sub
 
     <Fact>
-    Public Sub J11_HeaderClickSortsByThatColumnAndAgainReverses()
+    Public Sub HeaderClickSortsByThatColumnAndAgainReverses()
         MakeMemo("b")
         MakeMemo("a", "2")
         MakeMemo("c")
@@ -167,7 +167,7 @@ Public Class ListTests
     End Sub
 
     <Fact>
-    Public Sub J12_HeaderRightClickShowsSearchBoxAndEnterJumpsToFirstMatch()
+    Public Sub HeaderRightClickShowsSearchBoxAndEnterJumpsToFirstMatch()
         Dim autos = {MakeMemo("apple", "0", "20200101000003"), MakeMemo("banana", "0", "20200101000002"), MakeMemo("cherry", "0", "20200101000001")}
         Dim list = OpenList()
         Dim sv = list.SprMemolist.Sheets(0)
@@ -190,7 +190,7 @@ Public Class ListTests
     End Sub
 
     <Fact>
-    Public Sub J13_PopupSettingIsSavedAndReadBack()
+    Public Sub PopupSettingIsSavedAndReadBack()
         Dim list = OpenList()
         list.cmdSetting.PerformClick()
         Assert.True(list.PnlSetting.Visible)
@@ -211,7 +211,7 @@ Public Class ListTests
     End Sub
 
     <Fact>
-    Public Sub J14_EveryMemoSaveRefreshesAnOpenList()
+    Public Sub EveryMemoSaveRefreshesAnOpenList()
         Dim auto = MakeMemo("old")
         Dim list = OpenList()
         PreMemoLoad(auto, User)
@@ -223,7 +223,7 @@ Public Class ListTests
     End Sub
 
     <Fact>
-    Public Sub J15_ExitButtonClosesTheList()
+    Public Sub ExitButtonClosesTheList()
         Dim list = OpenList()
         list.cmdExit.PerformClick()
 

@@ -10,7 +10,7 @@ Public Class MemoTests
     End Function
 
     <Fact>
-    Public Sub J16_OpeningAMemoRestoresWhatWasSaved()
+    Public Sub OpeningAMemoRestoresWhatWasSaved()
         Dim memo = NewMemo()
         Dim auto = memo.FrmInfo.MemoAuto
         memo.lblTitle.Text = "제목 'x' ?"
@@ -47,7 +47,7 @@ Public Class MemoTests
     End Sub
 
     <Fact>
-    Public Sub J16_PositionIsCentredTheFirstTimeAndKeptWhenBeyondTheScreen()
+    Public Sub PositionIsCentredTheFirstTimeAndKeptWhenBeyondTheScreen()
         Dim auto = MakeMemo("memo")
         COMNAME = "other" & User
         PreMemoLoad(auto, User)
@@ -68,7 +68,7 @@ Public Class MemoTests
     End Sub
 
     <Fact>
-    Public Sub J17_PlusButtonMakesANewMemoInThatMemosHeaderColour()
+    Public Sub PlusButtonMakesANewMemoInThatMemosHeaderColour()
         Dim memo = NewMemo()
         memo.PnlTitle.BackColor = Color.FromArgb(1, 2, 3)
         memo.cmdAddMemo.PerformClick()
@@ -80,7 +80,7 @@ Public Class MemoTests
     End Sub
 
     <Fact>
-    Public Sub J18_PinTogglesOnTopAndIsSaved()
+    Public Sub PinTogglesOnTopAndIsSaved()
         Dim memo = NewMemo()
         memo.cmdTopMost.PerformClick()
         Assert.True(memo.TopMost)
@@ -94,7 +94,7 @@ Public Class MemoTests
     End Sub
 
     <Fact>
-    Public Sub J19_FontBarFormatsTheSelectedText()
+    Public Sub FontBarFormatsTheSelectedText()
         Dim memo = NewMemo()
         Dim box = memo.txt_Memo
         memo.cmdFont.PerformClick()
@@ -123,7 +123,7 @@ Public Class MemoTests
     End Sub
 
     <Fact>
-    Public Sub J20_TitlePanelSavesTheTitleAndCancelRestoresColours()
+    Public Sub TitlePanelSavesTheTitleAndCancelRestoresColours()
         Dim memo = NewMemo()
         memo.cmdSet.PerformClick()
         Assert.True(memo.PnlSet.Visible)
@@ -150,7 +150,7 @@ Public Class MemoTests
     End Sub
 
     <Fact>
-    Public Sub J21_FoldToABarAndUnfoldToTheSavedSizeKeepingTheFoldPosition()
+    Public Sub FoldToABarAndUnfoldToTheSavedSizeKeepingTheFoldPosition()
         Dim memo = NewMemo()
         memo.Size = New Size(400, 300)
         memo.cmdFold.PerformClick()
@@ -173,7 +173,7 @@ Public Class MemoTests
     End Sub
 
     <Fact>
-    Public Sub J22_TitleBarDragMovesAndEdgesAnswerResizeHitTests()
+    Public Sub TitleBarDragMovesAndEdgesAnswerResizeHitTests()
         Dim memo = NewMemo()
         Dim start = memo.Location
         Raise(memo.lblTitle, "OnMouseDown", New MouseEventArgs(MouseButtons.Left, 1, 10, 10, 0))
@@ -193,7 +193,7 @@ Public Class MemoTests
     End Sub
 
     <Fact>
-    Public Sub J23_DeactivationSavesOnlyWhenSomethingDiffers()
+    Public Sub DeactivationSavesOnlyWhenSomethingDiffers()
         Dim memo = NewMemo()
         Dim auto = memo.FrmInfo.MemoAuto
         memo.txt_Memo.Text = "changed"
@@ -206,7 +206,7 @@ Public Class MemoTests
     End Sub
 
     <Fact>
-    Public Sub J24_CloseDeletesAnEmptyMemoAndHidesAnyOther()
+    Public Sub CloseDeletesAnEmptyMemoAndHidesAnyOther()
         Dim empty = NewMemo()
         empty.cmdExit.PerformClick()
         Assert.Null(MemoField(empty.FrmInfo.MemoAuto, "me_auto"))

@@ -5,7 +5,7 @@ Public Class StartTests
     Inherits MemoTest
 
     <Fact>
-    Public Sub J0_StartOpensTheListAndTheShownMemosWhereTheSettingAllows()
+    Public Sub StartOpensTheListAndTheShownMemosWhereTheSettingAllows()
         User = "starttest"
         Query("DELETE FROM memo WHERE me_userid = @p0", User)
         Query("DELETE FROM baselist WHERE bl_code = @p0", User)
