@@ -162,7 +162,7 @@ Partial Class frmMemo
         Me.cmdFold.Dock = System.Windows.Forms.DockStyle.Right
         Me.cmdFold.EnableMarkup = False
         Me.cmdFold.Font = New System.Drawing.Font("굴림", 9.0!)
-        Me.cmdFold.Image = Global.pelvoZo.My.Resources.Resources.__00
+        Me.cmdFold.Image = Global.pelvoZo.My.Resources.Resources.fold_00
         Me.cmdFold.Location = New System.Drawing.Point(400, 0)
         Me.cmdFold.Name = "cmdFold"
         Me.cmdFold.Size = New System.Drawing.Size(25, 25)

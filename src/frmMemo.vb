@@ -507,7 +507,7 @@ Public Class frmMemo
                 ' does not overwrite MemoWidth and MemoHeight with the folded 250 x 25 size.
                 cmdFold.Tag = "1"
                 Me.Size = New Size(250, 25)
-                cmdFold.Image = My.Resources.__01
+                cmdFold.Image = My.Resources.fold_01
                 .MemoPreHeight = .MemoHeight
                 .MemoPrewidth = .MemoWidth
 
@@ -538,7 +538,7 @@ Public Class frmMemo
 
                 ' MemoWidth and MemoHeight already hold the restored size here, written by Resize.
                 UnFoldPositionChange(.MemoWidth, .MemoHeight)
-                cmdFold.Image = My.Resources.__00
+                cmdFold.Image = My.Resources.fold_00
             End If
 
             PanelSizeChange(cmdFont.Tag, cmdSet.Tag)

@@ -61,15 +61,15 @@ Namespace My.Resources
             End Get
         End Property
 
-        Friend ReadOnly Property __00() As Global.System.Drawing.Bitmap
+        Friend ReadOnly Property fold_00() As Global.System.Drawing.Bitmap
             Get
-                Return CType(ResourceManager.GetObject("__00", resourceCulture), Global.System.Drawing.Bitmap)
+                Return CType(ResourceManager.GetObject("fold_00", resourceCulture), Global.System.Drawing.Bitmap)
             End Get
         End Property
 
-        Friend ReadOnly Property __01() As Global.System.Drawing.Bitmap
+        Friend ReadOnly Property fold_01() As Global.System.Drawing.Bitmap
             Get
-                Return CType(ResourceManager.GetObject("__01", resourceCulture), Global.System.Drawing.Bitmap)
+                Return CType(ResourceManager.GetObject("fold_01", resourceCulture), Global.System.Drawing.Bitmap)
             End Get
         End Property
 
