@@ -176,70 +176,70 @@ Public Class frmMemo
 
     Private Function MemoSetRead() As Boolean
         Dim Sql As String = " SELECT * FROM memo WHERE me_auto = '" & FrmInfo.MemoAuto & "' AND me_userid = '" & SqlValue(FrmInfo.Userid) & "' AND me_dc <> '1' "
-        Dim dr As DataTable = My_SELECT(myCon, Sql, WSREC.DBDir)
-        If dr.Rows.Count = 0 Then
+        Dim DT As DataTable = My_SELECT(myCon, Sql, WSREC.DBDir)
+        If DT.Rows.Count = 0 Then
             MemoSetRead = False
         Else
             With FrmInfo
-                lblTitle.Text = Trim(dr.Rows(0).Item("me_title") & "")
-                txt_Memo.Text = Trim(dr.Rows(0).Item("me_memo") & "")
+                lblTitle.Text = Trim(DT.Rows(0).Item("me_title") & "")
+                txt_Memo.Text = Trim(DT.Rows(0).Item("me_memo") & "")
                 ' me_rtf holds compressed bytes of the RTF in code page 949. MemoSave encodes with
                 ' the same code page, and the two must stay matched.
-                Dim bytesubData() As Byte = DecompressByte_FromByte(dr.Rows(0).Item("me_rtf"))
+                Dim bytesubData() As Byte = DecompressByte_FromByte(DT.Rows(0).Item("me_rtf"))
                 txt_Memo.Rtf = Encoding.GetEncoding(949).GetString(bytesubData)
 
-                PnlTitle.BackColor = ColorFromArgb_Str(dr.Rows(0).Item("me_headerbackcolor"))
-                lblTitle.ForeColor = ColorFromArgb_Str(dr.Rows(0).Item("me_headerforecolor"))
+                PnlTitle.BackColor = ColorFromArgb_Str(DT.Rows(0).Item("me_headerbackcolor"))
+                lblTitle.ForeColor = ColorFromArgb_Str(DT.Rows(0).Item("me_headerforecolor"))
 
                 ' Position is read before the stored height and width are applied, so first-time
                 ' centring uses the form's size at this moment.
                 MemoLocationRead(FrmInfo.MemoAuto)
-                Me.Height = dr.Rows(0).Item("me_height")
-                Me.Width = dr.Rows(0).Item("me_width")
+                Me.Height = DT.Rows(0).Item("me_height")
+                Me.Width = DT.Rows(0).Item("me_width")
 
                 ' Any value other than "0" turns the flag on by calling the toggle, which starts
                 ' from the designer Tag "0".
-                If dr.Rows(0).Item("me_ontop") = "0" Then
+                If DT.Rows(0).Item("me_ontop") = "0" Then
                 Else : cmdTopMost_Click(Me, Nothing)
                 End If
 
-                If dr.Rows(0).Item("me_minimal") = "0" Then
+                If DT.Rows(0).Item("me_minimal") = "0" Then
                 Else : cmdFold_Click(Me, Nothing)
                 End If
             End With
             MemoSetRead = True
         End If
 
-        dr.Dispose() : dr = Nothing
+        DT.Dispose() : DT = Nothing
     End Function
 
     Private Sub MemoLocationRead(Auto As Integer)
         Dim Sql As String = " SELECT * FROM memoposition WHERE mep_meauto = " & Auto & " AND mep_computername = '" & SqlValue(COMNAME) & "' "
-        Dim dr As DataTable = My_SELECT(myCon, Sql, WSREC.DBDir)
+        Dim DT As DataTable = My_SELECT(myCon, Sql, WSREC.DBDir)
 
-        If dr.Rows.Count = 0 Then
+        If DT.Rows.Count = 0 Then
             ' Centres on the primary screen: a 1920 x 1080 screen and a 450 x 350 form give x 735,
             ' y 365.
-            Dim CY1 As String = Screen.PrimaryScreen.Bounds.Height / 2 - Me.Size.Height / 2   '세로크기 기준
-            Dim CY2 As String = Screen.PrimaryScreen.Bounds.Width / 2 - Me.Size.Width / 2         '가로크기 기준
-            Me.Location = New Point(CY2, CY1)
+            Dim TopPosi As String = Screen.PrimaryScreen.Bounds.Height / 2 - Me.Size.Height / 2   '세로크기 기준
+            Dim LeftPosi As String = Screen.PrimaryScreen.Bounds.Width / 2 - Me.Size.Width / 2         '가로크기 기준
+            Me.Location = New Point(LeftPosi, TopPosi)
 
             ' Creates the row for this computer so the UPDATE in MemoSave has a row to change.
             ' Positions are kept per computer name.
             Dim Str As String = String.Format("REPLACE INTO memoposition ( mep_meauto, mep_computername, mep_xpoint, mep_ypoint, mep_indate ) VALUES (
                     '{0}', '{1}', '{2}', '{3}', DATE_FORMAT(Now(),'%Y%m%d%H%i%s') )",
-                    FrmInfo.MemoAuto, SqlValue(COMNAME), CY2, CY1)
+                    FrmInfo.MemoAuto, SqlValue(COMNAME), LeftPosi, TopPosi)
 
             My_EXECUTE(myCon, Str, WSREC.DBDir)
         Else
             ' True from MemoLocationChk means the stored point lies beyond the virtual screen, so
             ' the form keeps its current location.
-            If Not MemoLocationChk(dr.Rows(0).Item("mep_xpoint"), dr.Rows(0).Item("mep_ypoint")) Then
-                Me.Location = New Point(dr.Rows(0).Item("mep_xpoint"), dr.Rows(0).Item("mep_ypoint"))
+            If Not MemoLocationChk(DT.Rows(0).Item("mep_xpoint"), DT.Rows(0).Item("mep_ypoint")) Then
+                Me.Location = New Point(DT.Rows(0).Item("mep_xpoint"), DT.Rows(0).Item("mep_ypoint"))
             End If
         End If
 
-        dr.Dispose() : dr = Nothing
+        DT.Dispose() : DT = Nothing
     End Sub
 
     ''' <summary>
@@ -426,23 +426,23 @@ Public Class frmMemo
             F = txt_Memo.Font
         End If
 
-        Dim FS As FontStyle, bol As Boolean = False
+        Dim FS As FontStyle, HasStyle As Boolean = False
 
         Select Case sender.Name
             Case btn_Font_B.Name
                 FS = Drawing.FontStyle.Bold
-                If F.Bold Then bol = True
+                If F.Bold Then HasStyle = True
             Case btn_Font_I.Name
                 FS = Drawing.FontStyle.Italic
-                If F.Italic Then bol = True
+                If F.Italic Then HasStyle = True
             Case btn_Font_U.Name
                 FS = Drawing.FontStyle.Underline
-                If F.Underline Then bol = True
+                If F.Underline Then HasStyle = True
             Case btn_Font_S.Name
                 FS = Drawing.FontStyle.Strikeout
-                If F.Strikeout Then bol = True
+                If F.Strikeout Then HasStyle = True
         End Select
-        If F IsNot Nothing AndAlso bol Then
+        If F IsNot Nothing AndAlso HasStyle Then
             ' Clears only the clicked style bit, so Bold+Italic with Bold clicked gives Italic.
             ' Otherwise the bit is added.
             txt_Memo.SelectionFont = New Font(F, F.Style And Not FS)
@@ -584,7 +584,7 @@ Public Class frmMemo
 #End Region
 
 #Region "포커스 이동시 저장"
-    Private Sub txt_Memo_Leave(sender As Object, e As EventArgs) Handles Me.Deactivate
+    Private Sub frmMemo_Deactivate(sender As Object, e As EventArgs) Handles Me.Deactivate
         If FormLoadChk = False Then Exit Sub
         ' FormClose is set once closing starts, so the Deactivate raised during close does not
         ' save again.
@@ -672,7 +672,7 @@ Public Class frmMemo
             ' Same code page 949 that MemoSetRead decodes with.
             Dim bytesubData() As Byte = Encoding.GetEncoding(949).GetBytes(.MemoRtf)
             bytesubData = CompressByte(bytesubData)
-            Dim Maemo_str As String = String.Format("UPDATE memo SET                     
+            Dim Memo_Str As String = String.Format("UPDATE memo SET                     
                     me_title = '{0}', 
                     me_memo = '{1}',          
                     me_rtf = ?, 
@@ -688,11 +688,11 @@ Public Class frmMemo
                                                     SqlValue(.MemoTitle), SqlStr(.MemoText, 0), .MemoHeaderBackColor, .MemoHeaderForecolor, HeightChk, WidthChk, TopMostChk, FoldChk, DCGubun, UpdateDateName, .MemoAuto)
             ' The RTF bytes are not formatted into the text; byteToBlobField is handed them for
             ' the ? placeholder.
-            byteToBlobField(myCon, Maemo_str, bytesubData, WSREC.DBDir)
+            byteToBlobField(myCon, Memo_Str, bytesubData, WSREC.DBDir)
 
 
             ' Only updates. The row for this memo and computer is created by MemoLocationRead.
-            Dim Maemoposition_Str As String = String.Format("UPDATE memoposition SET                    
+            Dim MemoPosition_Str As String = String.Format("UPDATE memoposition SET                    
                     mep_xpoint = '{0}', 
                     mep_ypoint = '{1}',
                     mep_foldxpoint = '{2}', 
@@ -700,7 +700,7 @@ Public Class frmMemo
                    {4} = DATE_FORMAT(Now(),'%Y%m%d%H%i%s')
                    WHERE mep_meauto = '{5}' AND mep_computername = '{6}' ",
                    .MemoXpoint, .MemoYpoint, .MemoFoldXpoint, .MemoFoldYPoint, UpdateDateName_P, .MemoAuto, SqlValue(COMNAME))
-            My_EXECUTE(myCon, Maemoposition_Str, WSREC.DBDir)
+            My_EXECUTE(myCon, MemoPosition_Str, WSREC.DBDir)
             ' Refreshes the list window, when it is open, so it shows the saved state.
             If frmMemolist.f IsNot Nothing Then frmMemolist.f.cmdRefresh.PerformClick()
         End With
