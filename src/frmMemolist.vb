@@ -132,7 +132,7 @@ Public Class frmMemolist
     End Sub
 #End Region
 
-#Region "메레상태 이미지 불러오기"
+#Region "메모상태 이미지 불러오기"
     Private Function MemoStateImageLoad(MemoState As Boolean) As Image
         If MemoState = True Then
             Return My.Resources.eye_see
@@ -289,7 +289,7 @@ Public Class frmMemolist
     ''' <summary>
     ''' 메모 영구삭제
     ''' </summary>
-    Private Sub tsmDelete_Click_1(sender As Object, e As EventArgs) Handles tsmDelete.Click
+    Private Sub tsmDelete_Click(sender As Object, e As EventArgs) Handles tsmDelete.Click
         MemoOperation("영구삭제")
     End Sub
 
@@ -372,8 +372,6 @@ Public Class frmMemolist
     ''' 동작
     ''' </summary>
     Private Sub MemoWork(MemoAuto As String, Userid As String, MemoGubun As String)
-        Dim sv As FarPoint.Win.Spread.SheetView = SprMemolist.Sheets(0)
-
         Select Case MemoGubun
             Case "보이기"
                 ' A memo is opened only if no frmMemo with that Tag is open, so no duplicate
@@ -413,8 +411,6 @@ Public Class frmMemolist
 
                 Call PreMemoLoad(MemoAuto, Userid)
         End Select
-
-        sv = Nothing
     End Sub
 #End Region
 
@@ -508,9 +504,9 @@ Public Class frmMemolist
         BaselistMemoSetSave()
     End Sub
 
-#Region "basedltMemoSetSave"
+#Region "BaselistMemoSetSave"
     ''' <summary>
-    ''' basedltMemoSetSave
+    ''' BaselistMemoSetSave
     ''' </summary>
     Private Sub BaselistMemoSetSave()
         Dim strSet, strSetUser As String
