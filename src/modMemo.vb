@@ -3,13 +3,8 @@ Imports pelnodexModCommon
 
 Module modMemo
     Public Function RGBColorRead(ByVal Color As System.Drawing.Color) As String
-        Dim ColorValue As String = ""
-
-
         ' Alpha is dropped, for example "255,128,0".
-        ColorValue = Color.R & "," & Color.G & "," & Color.B
-
-        Return ColorValue
+        Return Color.R & "," & Color.G & "," & Color.B
     End Function
 
     Public Sub NewMemoCreate(Userid As String, Optional MemoColor As System.Drawing.Color = Nothing)
